@@ -85,8 +85,9 @@ Public Class OP_VisitReOpen
             grdreopen.DataBind()
             Pbll = New Cylaza.Mediware.CAS.Domain.PatientBLL
             ' The converted patient number is written back to the textbox, so the user sees the
-            ' form used for the lookup.
+            ' form used for the lookup; the empty value attribute the page class sets would hide it.
             txtpatientid.Text = Pbll.PatientNumberConvert(txtpatientid.Text.Trim())
+            txtpatientid.Attributes.Remove("value")
 
             objPhysicalDrive = SettingsBLL.GetHospitalSettings()
             If txtpatientid.Text.Trim().Length > 0 Then
@@ -171,8 +172,8 @@ Public Class OP_VisitReOpen
             For i = 0 To grdreopen.Rows.Count - 1
                 Dim haid As HtmlInputHidden = grdreopen.Rows(i).Cells(2).FindControl("vscslnouniq")
                 Dim hadoid As HtmlInputHidden = grdreopen.Rows(i).Cells(2).FindControl("docode")
-                Dim chkcls As CheckBox = grdreopen.Rows(i).Cells(2).FindControl("chkclose")
-                If chkcls.Checked = True Then
+                Dim chkcop As CheckBox = grdreopen.Rows(i).Cells(3).FindControl("chkopen")
+                If chkcop.Checked = True Then
                     ' Bill status is read again at save time, so a visit whose billing is no
                     ' longer closed since the grid was shown is skipped.
                     dtbillopen = OPReopenBLL.GetBillstatus(hadoid.Value, haid.Value)
