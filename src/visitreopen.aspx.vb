@@ -161,6 +161,7 @@ Public Class OP_VisitReOpen
     Protected Sub btnadvsav_ServerClick(sender As Object, e As EventArgs) Handles btnadvsav.ServerClick
         Dim dtbillopen As New DataTable
         Dim cnt As Integer = 0
+        Dim saved As Boolean = False
         Dim ReopenObjDto As New Cylaza.Mediware.CAS.Core.VisitDto
         Dim Pbll As New Cylaza.Mediware.CAS.Domain.PatientBLL
         Try
@@ -183,7 +184,7 @@ Public Class OP_VisitReOpen
                             ' is sent in 12-hour form with AM/PM.
                             Dim getdata = OPReopenBLL.SaveReopenEntry(hadoid.Value, haid.Value, CDate(dtbillopen.Rows(0)("sysdate").ToString()).ToString("dd/MM/yyyy hh:mm:ss tt"), ReopenObjDto)
                             If getdata = True Then
-                                Call SearchReopen()
+                                saved = True
                                 RunScript("ShowError('Info','Data saved successfully')")
                                 RunScript(" $('#txtpatientid').focus();")
                             Else
@@ -197,6 +198,8 @@ Public Class OP_VisitReOpen
                 End If
 
             Next
+            ' The grid is refreshed once every ticked row is saved, as rebinding it clears the ticks.
+            If saved Then Call SearchReopen()
             If cnt = 0 Then
                 RunScript("ShowError('Warning','Nothing to Save ')")
                 RunScript("$('#txtpatientid').focus();")

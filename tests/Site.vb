@@ -70,7 +70,7 @@ Public Class Site
         Dim typed As String = Numbers.Next(1, 999999999).ToString()
         Dim ptNo As String = typed.PadLeft(10, "0"c)
         Query("INSERT INTO insurance_company VALUES ('T1', 'Acme Health') ON CONFLICT DO NOTHING")
-        Query("INSERT INTO doctor VALUES ('T1', 'Dr One'), ('T2', 'Dr Two') ON CONFLICT DO NOTHING")
+        Query("INSERT INTO doctor VALUES ('T1', 'Dr One'), ('T2', 'Dr Two'), ('T3', 'Dr Three') ON CONFLICT DO NOTHING")
         Query("INSERT INTO patient VALUES (?, ?, ?)", ptNo, "Patient " & typed, typed & ".jpg")
         Dim older As Object = Query("INSERT INTO visit (pt_no, vsd_date) VALUES (?, '2025-01-05') RETURNING vsd_id", ptNo)
         Query("INSERT INTO visit_doctor (vsd_id, do_code, vsc_billstatus) VALUES (?, 'T1', 'Y')", older)
