@@ -29,7 +29,7 @@ su postgres -c "psql -qtAc \"SELECT 1 FROM pg_roles WHERE rolname = 'visitreopen
     su postgres -c "psql -qc \"CREATE ROLE visitreopen LOGIN PASSWORD 'visitreopen'\""
 su postgres -c "psql -qtAc \"SELECT 1 FROM pg_database WHERE datname = 'visitreopen'\"" | grep -q 1 ||
     su postgres -c "createdb -O visitreopen visitreopen"
-PGPASSWORD=visitreopen psql -q -h 127.0.0.1 -U visitreopen -d visitreopen -v ON_ERROR_STOP=1 -f db/schema.sql
+PGPASSWORD=visitreopen PGOPTIONS="-c client_min_messages=warning" psql -q -h 127.0.0.1 -U visitreopen -d visitreopen -v ON_ERROR_STOP=1 -f db/schema.sql
 
 # The site: Mono's FastCGI server behind nginx, which also serves Debian's jQuery.
 fastcgi-mono-server4 /applications=/:"$PWD/src/" /socket=tcp:127.0.0.1:"$FASTCGI_PORT" >"$run/fastcgi.log" 2>&1 &
