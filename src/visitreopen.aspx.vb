@@ -165,7 +165,7 @@ Public Class OP_VisitReOpen
         Dim ReopenObjDto As New Cylaza.Mediware.CAS.Core.VisitDto
         Dim Pbll As New Cylaza.Mediware.CAS.Domain.PatientBLL
         Try
-            ' A missing session value throws here; the catch logs it and nothing is saved.
+            ' A missing session value throws here; the catch logs it, says so and nothing is saved.
             ReopenObjDto.mh_Code = Session("HoCode").ToString.Trim
             ReopenObjDto.us_Code = Session("UserCode").ToString.Trim
             ReopenObjDto.pt_No = Pbll.PatientNumberConvert(txtpatientid.Text.Trim())
@@ -181,8 +181,8 @@ Public Class OP_VisitReOpen
                     If dtbillopen.Rows.Count > 0 Then
                         If dtbillopen.Rows(0)("VSC_BILLSTATUS").ToString = "Y" Then
                             ' The timestamp comes from the sysdate column of the status query and
-                            ' is sent in 12-hour form with AM/PM.
-                            Dim getdata = OPReopenBLL.SaveReopenEntry(hadoid.Value, haid.Value, CDate(dtbillopen.Rows(0)("sysdate").ToString()).ToString("dd/MM/yyyy hh:mm:ss tt"), ReopenObjDto)
+                            ' is sent in 12-hour form with AM/PM, whatever the server's culture.
+                            Dim getdata = OPReopenBLL.SaveReopenEntry(hadoid.Value, haid.Value, CDate(dtbillopen.Rows(0)("sysdate").ToString()).ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture), ReopenObjDto)
                             If getdata = True Then
                                 saved = True
                                 RunScript("ShowError('Info','Data saved successfully')")
@@ -206,6 +206,7 @@ Public Class OP_VisitReOpen
             End If
         Catch ex As Exception
             _GenFun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            RunScript("ShowError('Info','Data cannot be saved')")
             Exit Sub
         End Try
     End Sub
