@@ -251,7 +251,6 @@ Namespace ASP
 
         Public Sub __DataBinding__control14(ByVal sender As Object, ByVal e As System.EventArgs)
             Dim htmlInputHidden As System.Web.UI.HtmlControls.HtmlInputHidden = CType(sender, System.Web.UI.HtmlControls.HtmlInputHidden)
-            Dim dataItemContainer As System.Web.UI.IDataItemContainer = CType(htmlInputHidden.BindingContainer, System.Web.UI.IDataItemContainer)
             ' Page.Eval reads the data item that is currently being bound, so this only works
             ' during DataBind. A DBNull value becomes an empty string. The same value is also
             ' written to data-vscslno for client script.
@@ -274,7 +273,6 @@ Namespace ASP
 
         Public Sub __DataBinding__control15(ByVal sender As Object, ByVal e As System.EventArgs)
             Dim htmlInputHidden As System.Web.UI.HtmlControls.HtmlInputHidden = CType(sender, System.Web.UI.HtmlControls.HtmlInputHidden)
-            Dim dataItemContainer As System.Web.UI.IDataItemContainer = CType(htmlInputHidden.BindingContainer, System.Web.UI.IDataItemContainer)
             ' DO_CODE must be present in the data source, or Eval throws while the row binds.
             htmlInputHidden.Value = System.Convert.ToString(Me.Eval("DO_CODE"), System.Globalization.CultureInfo.CurrentCulture)
             CType(htmlInputHidden, System.Web.UI.IAttributeAccessor).SetAttribute("data-docode", System.Convert.ToString(Me.Eval("DO_CODE"), System.Globalization.CultureInfo.CurrentCulture))
@@ -314,9 +312,7 @@ Namespace ASP
             ' Posted values must be read by finding the controls in each row.
             templateField1.ItemTemplate = New System.Web.UI.CompiledBindableTemplateBuilder(New System.Web.UI.BuildTemplateMethod(AddressOf Me.__BuildControl__control13), Nothing)
             templateField1.HeaderText = "Visit Closed"
-            Dim controlStyle As System.Web.UI.WebControls.Style = templateField1.ControlStyle
-            Dim unit As System.Web.UI.WebControls.Unit = New System.Web.UI.WebControls.Unit(50.0, System.Web.UI.WebControls.UnitType.Pixel)
-            controlStyle.Width = unit
+            templateField1.ControlStyle.Width = New System.Web.UI.WebControls.Unit(50.0, System.Web.UI.WebControls.UnitType.Pixel)
             templateField1.HeaderStyle.CssClass = "CenterAlign"
             templateField1.ItemStyle.HorizontalAlign = System.Web.UI.WebControls.HorizontalAlign.Center
             Return templateField1
@@ -381,9 +377,7 @@ Namespace ASP
             gridView1.BorderStyle = System.Web.UI.WebControls.BorderStyle.None
             gridView1.CellPadding = 4
             gridView1.GridLines = System.Web.UI.WebControls.GridLines.None
-            Dim gridView2 As System.Web.UI.WebControls.GridView = gridView1
-            Dim unit As System.Web.UI.WebControls.Unit = New System.Web.UI.WebControls.Unit(100.0, System.Web.UI.WebControls.UnitType.Percentage)
-            gridView2.Width = unit
+            gridView1.Width = New System.Web.UI.WebControls.Unit(100.0, System.Web.UI.WebControls.UnitType.Percentage)
             gridView1.HeaderStyle.HorizontalAlign = System.Web.UI.WebControls.HorizontalAlign.Center
             Me.__BuildControl__control4(gridView1.PagerSettings)
             Me.__BuildControl__control5(gridView1.PagerStyle)
